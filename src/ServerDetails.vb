@@ -258,7 +258,6 @@ Public Class ServerDetails
                 Dim Dropoptions As New ScriptingOptions
                 Dropoptions.ScriptDrops = True
                 Dropoptions.IncludeIfNotExists = chkIncludeIfNotExists.Checked
-                Dropoptions.ScriptDrops = chkIncludeIfNotExists.Checked
                 Dim arrayScript As New System.Collections.Specialized.StringCollection()
                 arrayScript.Add("--- Script source server: " & srv.Name)
                 arrayScript.Add("--- Script generated at: " & Now)
