@@ -5,7 +5,7 @@ set -e
 need=""
 command -v mono >/dev/null || need="$need mono-complete"
 command -v mariadbd >/dev/null || need="$need mariadb-server"
-command -v xvfb-run >/dev/null || need="$need xvfb"
+command -v xvfb-run >/dev/null && command -v xauth >/dev/null || need="$need xvfb xauth"
 if [ -n "$need" ]; then
   apt-get update
   DEBIAN_FRONTEND=noninteractive apt-get install -y $need
