@@ -68,6 +68,34 @@ Friend Module Ui
         Return text
     End Function
 
+    ''' <summary>Clicks the form's button of that name.</summary>
+    Friend Sub Click(ByVal form As ServerDetails, ByVal button As String)
+        CType(form.Controls.Find(button, True)(0), Button).PerformClick()
+    End Sub
+
+    ''' <summary>Lists with that button in sample, scripts the item from the General tab and returns the script window's text.</summary>
+    Friend Function ScriptOf(ByVal form As ServerDetails, ByVal listButton As String, ByVal item As String) As String
+        form.cbDBList.SelectedItem = "sample"
+        Click(form, listButton)
+        form.tabctrlOptions.SelectedIndex = 0
+        form.lbObjectList.SelectedItem = item
+        form.btnScriptSelected.PerformClick()
+        Dim window As ScriptForm = Application.OpenForms.OfType(Of ScriptForm)().Single()
+        Dim text As String = window.rtbScriptBox.Text.Replace(vbCr, "")
+        window.Close()
+        Return text
+    End Function
+
+    ''' <summary>Asserts that the parts stand in the text in this order.</summary>
+    Friend Sub AssertInOrder(ByVal text As String, ByVal ParamArray parts() As String)
+        Dim at As Integer = 0
+        For Each part As String In parts
+            Dim found As Integer = text.IndexOf(part, at, StringComparison.Ordinal)
+            Assert.True(found >= 0, "missing after position " & at & ": " & part & vbLf & text)
+            at = found + part.Length
+        Next
+    End Sub
+
     ''' <summary>The first column of the first row of a query run on the server as the OS user.</summary>
     Friend Function Sql(ByVal query As String) As Object
         Using connection As New MySqlConnection("Server=/run/mysqld/mysqld.sock;Protocol=Unix;User ID=" & Environment.UserName)
