@@ -96,11 +96,15 @@ Friend Module Ui
         Next
     End Sub
 
-    ''' <summary>The first column of the first row of a query run on the server as the OS user.</summary>
-    Friend Function Sql(ByVal query As String) As Object
+    ''' <summary>The first column of the first row of a query, with its values as @p0, @p1, …, run on the server as the OS user.</summary>
+    Friend Function Sql(ByVal query As String, ByVal ParamArray values() As Object) As Object
         Using connection As New MySqlConnection("Server=/run/mysqld/mysqld.sock;Protocol=Unix;User ID=" & Environment.UserName)
             connection.Open()
-            Return New MySqlCommand(query, connection).ExecuteScalar()
+            Dim command As New MySqlCommand(query, connection)
+            For i As Integer = 0 To values.Length - 1
+                command.Parameters.AddWithValue("@p" & i, values(i))
+            Next
+            Return command.ExecuteScalar()
         End Using
     End Function
 End Module
