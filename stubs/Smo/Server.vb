@@ -8,8 +8,8 @@ Imports MySqlConnector
 Namespace Microsoft.SqlServer.Management.Smo
 
     ''' <summary>
-    ''' Reads each thing once, when first asked, and keeps it. A Server made from a name connects
-    ''' with the OS login when first used.
+    ''' Reads each thing once, when first asked, and keeps it. A Server made from a name logs in
+    ''' with the OS login for each statement it runs.
     ''' </summary>
     Public Class Server
         Private ReadOnly conn As ServerConnection
@@ -65,23 +65,31 @@ Namespace Microsoft.SqlServer.Management.Smo
             End Get
         End Property
 
-        ''' <summary>Runs one statement with its values as parameters @p0, @p1, … and returns its rows.</summary>
+        ''' <summary>
+        ''' Runs one statement with its values as parameters @p0, @p1, … and returns its rows. A
+        ''' connection that is not open is opened for this statement alone and given back to the pool.
+        ''' </summary>
         Friend Function Query(ByVal sql As String, ByVal ParamArray values() As Object) As List(Of Object())
-            If conn.Connection Is Nothing Then conn.Connect()
-            Using command As New MySqlCommand(sql, conn.Connection)
-                For i As Integer = 0 To values.Length - 1
-                    command.Parameters.AddWithValue("@p" & i, values(i))
-                Next
-                Dim rows As New List(Of Object())
-                Using reader As MySqlDataReader = command.ExecuteReader()
-                    While reader.Read()
-                        Dim row(reader.FieldCount - 1) As Object
-                        reader.GetValues(row)
-                        rows.Add(row)
-                    End While
+            Dim opened As Boolean = conn.Connection Is Nothing
+            If opened Then conn.Connect()
+            Try
+                Using command As New MySqlCommand(sql, conn.Connection)
+                    For i As Integer = 0 To values.Length - 1
+                        command.Parameters.AddWithValue("@p" & i, values(i))
+                    Next
+                    Dim rows As New List(Of Object())
+                    Using reader As MySqlDataReader = command.ExecuteReader()
+                        While reader.Read()
+                            Dim row(reader.FieldCount - 1) As Object
+                            reader.GetValues(row)
+                            rows.Add(row)
+                        End While
+                    End Using
+                    Return rows
                 End Using
-                Return rows
-            End Using
+            Finally
+                If opened Then conn.Disconnect()
+            End Try
         End Function
     End Class
 
