@@ -2,6 +2,7 @@
 # Stand-in database server: installs what runs need when it is missing (Mono, MariaDB, Xvfb),
 # starts MariaDB if it does not answer, and loads stubs/sample.sql afresh. See README.md.
 set -e
+export PATH="$PATH:/usr/sbin:/sbin"
 need=""
 command -v mono >/dev/null || need="$need mono-complete"
 command -v mariadbd >/dev/null || need="$need mariadb-server"
