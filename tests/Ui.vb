@@ -48,7 +48,7 @@ Friend Module Ui
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
-    ''' <summary>Clicks a control whose handler shows a message box; closes the box and returns its text.</summary>
+    ''' <summary>Clicks a control whose handler shows a message box; closes the box and returns its text (Mono's box keeps it in msgbox_text).</summary>
     Friend Function MessageOf(ByVal click As Action) As String
         Dim text As String = Nothing
         Dim closer As New System.Windows.Forms.Timer With {.Interval = 100}

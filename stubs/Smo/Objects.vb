@@ -1,5 +1,5 @@
 ' Stand-in for SMO's Database, its object collections, the scriptable objects (Table, View,
-' StoredProcedure, UserDefinedFunction, DatabaseDdlTrigger, Agent.Job) and ScriptingOptions
+' StoredProcedure, UserDefinedFunction, DatabaseDdlTrigger, Agent.Job), Trigger and ScriptingOptions
 ' (Microsoft.SqlServer.Management.Smo), over a MariaDB server's information_schema and its
 ' SHOW CREATE statements. See README.md.
 Imports System.Collections
