@@ -161,10 +161,17 @@ Namespace Microsoft.SqlServer.Management.Smo
             End Get
         End Property
 
+        ''' <summary>`database`.`name`</summary>
+        Friend ReadOnly Property QualifiedName As String
+            Get
+                Return Quote(dbName) & "." & Quote(Name)
+            End Get
+        End Property
+
         ''' <summary>One statement an element.</summary>
         Public Function Script(ByVal options As ScriptingOptions) As StringCollection
             Dim result As New StringCollection()
-            Dim qualified As String = Quote(dbName) & "." & Quote(Name)
+            Dim qualified As String = QualifiedName
             If options.ScriptDrops Then
                 result.Add("DROP " & kind & If(options.IncludeIfNotExists, " IF EXISTS ", " ") & qualified)
                 Return result
@@ -218,7 +225,7 @@ Namespace Microsoft.SqlServer.Management.Smo
             Return lines(0) & ControlChars.Lf & String.Join("," & ControlChars.Lf, body) & ControlChars.Lf & lines(lines.Length - 1)
         End Function
 
-        Friend Shared Function Quote(ByVal identifier As String) As String
+        Private Shared Function Quote(ByVal identifier As String) As String
             Return "`" & identifier.Replace("`", "``") & "`"
         End Function
     End Class
@@ -288,7 +295,7 @@ Namespace Microsoft.SqlServer.Management.Smo.Agent
 
         ''' <summary>Writes IsEnabled to the server.</summary>
         Public Sub Alter()
-            srv.Query("ALTER EVENT " & Quote(dbName) & "." & Quote(Name) & If(IsEnabled, " ENABLE", " DISABLE"))
+            srv.Query("ALTER EVENT " & QualifiedName & If(IsEnabled, " ENABLE", " DISABLE"))
         End Sub
     End Class
 
