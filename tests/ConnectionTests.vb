@@ -2,6 +2,14 @@ Imports WindowsApplication
 
 Public Class ConnectionTests
 
+    ''' <summary>Unchecks integrated login and fills in the sample's SQL login with this password.</summary>
+    Private Shared Sub FillSqlLogin(ByVal form As ServerDetails, ByVal password As String)
+        form.txtServerName.Text = "localhost"
+        form.chkUseIntegratedAuthentication.Checked = False
+        form.txtUserName.Text = "sample_login"
+        form.mtxtPassword.Text = password
+    End Sub
+
     <Fact>
     Public Sub StartOpensTheMainWindowWithListingAndScriptingDisabled()
         Ui.Run(False, Sub(main)
@@ -30,10 +38,7 @@ Public Class ConnectionTests
     <Fact>
     Public Sub ConnectWithTheSqlLogin()
         Ui.Run(False, Sub(form)
-                          form.txtServerName.Text = "localhost"
-                          form.chkUseIntegratedAuthentication.Checked = False
-                          form.txtUserName.Text = "sample_login"
-                          form.mtxtPassword.Text = "sample-pw"
+                          FillSqlLogin(form, "sample-pw")
                           form.btnConnect.PerformClick()
                           Assert.Equal("DisConnect", form.btnConnect.Text)
                           Assert.Equal(New String() {"information_schema", "sample"}, form.cbDBList.Items.Cast(Of String))
@@ -43,9 +48,7 @@ Public Class ConnectionTests
     <Fact>
     Public Sub SqlLoginWithAnEmptyFieldGivesItsMessageAndDoesNotConnect()
         Ui.Run(False, Sub(form)
-                          form.chkUseIntegratedAuthentication.Checked = False
-                          form.txtUserName.Text = "sample_login"
-                          form.mtxtPassword.Text = ""
+                          FillSqlLogin(form, "")
                           Assert.Equal("Login/Password fields can't be Empty", Ui.MessageOf(AddressOf form.btnConnect.PerformClick))
                           Assert.NotEqual("DisConnect", form.btnConnect.Text)
                       End Sub)
@@ -54,10 +57,7 @@ Public Class ConnectionTests
     <Fact>
     Public Sub SqlLoginWithAWrongPasswordShowsTheErrorAndStaysDisconnected()
         Ui.Run(False, Sub(form)
-                          form.txtServerName.Text = "localhost"
-                          form.chkUseIntegratedAuthentication.Checked = False
-                          form.txtUserName.Text = "sample_login"
-                          form.mtxtPassword.Text = "wrong"
+                          FillSqlLogin(form, "wrong")
                           Assert.Contains("Access denied", Ui.MessageOf(AddressOf form.btnConnect.PerformClick))
                           Assert.Equal("Connect", form.btnConnect.Text)
                           Assert.False(form.gbxListing.Enabled)
