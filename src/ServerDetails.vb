@@ -160,7 +160,7 @@ Public Class ServerDetails
         Dim dbindex As Integer
         Dim tbLecd As Table
         Dim urns() As Urn
-        Dim tSvr As New Server(txtServerName.Text)
+        Dim tSvr As New Server(conn)
         dbindex = cbDBList.SelectedIndex
         ' Databases are indexed by the combo position; this relies on PopulateDBList adding them
         ' in collection order with no filtering.
@@ -199,7 +199,7 @@ Public Class ServerDetails
         pbmain.Visible = True
         Dim sprocLcd As StoredProcedure
         Dim dbindex As Integer
-        Dim tSvr As New Server(txtServerName.Text)
+        Dim tSvr As New Server(conn)
         Dim urns() As Urn
         dbindex = cbDBList.SelectedIndex
         Dim ix As Integer = tSvr.Databases(dbindex).StoredProcedures.Count
@@ -239,7 +239,7 @@ Public Class ServerDetails
                 pbmain.Visible = True
                 ScriptForm.Visible = True
                 pbmain.Value = 0
-                srv = New Server(txtServerName.Text)
+                srv = New Server(conn)
                 db = srv.Databases.Item(cbDBList.SelectedIndex)
                 ' It is declared as Object, so the option setters below bind late; this needs
                 ' Option Strict off.
@@ -360,7 +360,7 @@ Public Class ServerDetails
         Me.Cursor = Cursors.WaitCursor
         lbObjectList.Items.Clear()
         pbmain.Visible = True
-        Dim tSvr As New Server(txtServerName.Text)
+        Dim tSvr As New Server(conn)
         Dim ix As Integer = tSvr.JobServer.Jobs.Count
         pbmain.Value = 0
         pbmain.Maximum = ix
@@ -389,7 +389,7 @@ Public Class ServerDetails
             Exit Sub
         Else
             Dim jobnum As Integer = Me.lbObjectList.SelectedIndex
-            Dim tSvr As New Server(txtServerName.Text)
+            Dim tSvr As New Server(conn)
             Dim tJob As Agent.Job
             tJob = tSvr.JobServer.Jobs(jobnum)
             tJob.IsEnabled = False
@@ -409,7 +409,7 @@ Public Class ServerDetails
             Me.Cursor = Cursors.Arrow
             Exit Sub
         Else
-            Dim tSvr As New Server(txtServerName.Text)
+            Dim tSvr As New Server(conn)
             ' Alter is called after the property is set, so the new value is written to the
             ' server.
             tSvr.JobServer.Jobs(Me.lbObjectList.SelectedIndex).IsEnabled = True
@@ -425,7 +425,7 @@ Public Class ServerDetails
         pbmain.Visible = True
         Dim funcLcd As UserDefinedFunction
         Dim dbindex As Integer
-        Dim tSvr As New Server(txtServerName.Text)
+        Dim tSvr As New Server(conn)
         Dim urns() As Urn
         db = tSvr.Databases.Item(cbDBList.SelectedItem)
         dbindex = cbDBList.SelectedIndex
@@ -520,7 +520,7 @@ Public Class ServerDetails
     Private Sub BtnTriggers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTriggers.Click
         Me.Cursor = Cursors.WaitCursor
         lbObjectList.Items.Clear()
-        srv = New Server(txtServerName.Text)
+        srv = New Server(conn)
         Dim ver As String = srv.Information.VersionString
 
         ' A version string starting with "8." is SQL Server 2000. The check runs before any

@@ -42,6 +42,11 @@ Public Class ConnectionTests
                           form.btnConnect.PerformClick()
                           Assert.Equal("DisConnect", form.btnConnect.Text)
                           Assert.Equal(New String() {"information_schema", "sample"}, form.cbDBList.Items.Cast(Of String))
+                          ' Listing goes through the same login, so only the granted table shows.
+                          form.cbDBList.SelectedItem = "sample"
+                          form.btnGetTableList.PerformClick()
+                          form.btnConnect.PerformClick()
+                          Assert.Equal({"customers"}, form.lbObjectList.Items.Cast(Of String))
                       End Sub)
     End Sub
 
