@@ -507,7 +507,7 @@ Public Class ServerDetails
     End Sub
 
     Private Sub TabCtrlObjects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabCtrlObjects.Click
-        If TabCtrlObjects.SelectedIndex = 0 Then
+        If TabCtrlObjects.SelectedIndex = 0 And btnConnect.Text = "DisConnect" Then
             gbxListing.Enabled = True
             gbxScripting.Enabled = True
         ElseIf TabCtrlObjects.SelectedIndex = 1 Then

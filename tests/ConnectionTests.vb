@@ -18,6 +18,9 @@ Public Class ConnectionTests
                               Assert.Equal("MS SQL Server scripter - by SBrimevel (brimevel.info)", form.Text)
                               Assert.False(form.gbxListing.Enabled)
                               Assert.False(form.gbxScripting.Enabled)
+                              ' Clicking the Listing tab does not enable them before a connect.
+                              GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.TabCtrlObjects, {EventArgs.Empty})
+                              Assert.False(form.gbxListing.Enabled)
                           End Using
                       End Sub)
     End Sub
