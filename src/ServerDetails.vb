@@ -383,7 +383,7 @@ Public Class ServerDetails
 
     Private Sub btnDisableJob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisableJob.Click
         Me.Cursor = Cursors.WaitCursor
-        If dbObjType <> "JOB" Then
+        If dbObjType <> "JOB" Or Me.lbObjectList.SelectedIndex < 0 Then
             MsgBox("List the Jobs by clicking on the ""Jobs"" button and select a Job to Enable of Disable")
             Me.Cursor = Cursors.Arrow
             Exit Sub
@@ -404,7 +404,7 @@ Public Class ServerDetails
 
     Private Sub btnEnableJob_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnableJob.Click
         Me.Cursor = Cursors.WaitCursor
-        If dbObjType <> "JOB" Then
+        If dbObjType <> "JOB" Or Me.lbObjectList.SelectedIndex < 0 Then
             MsgBox("List the Jobs by clicking on the ""Jobs"" button and select a Job to Enable of Disable")
             Me.Cursor = Cursors.Arrow
             Exit Sub

@@ -39,7 +39,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub EnableOrDisableBeforeTheJobsAreListedGivesItsMessage()
+    Public Sub EnableOrDisableWithoutAListedJobSelectedGivesItsMessage()
         Ui.Run(True, Sub(form)
                          form.cbDBList.SelectedItem = "sample"
                          form.btnGetTableList.PerformClick()
@@ -47,6 +47,9 @@ Public Class JobTests
                          form.tabctrlOptions.SelectedIndex = 1
                          Assert.Equal("List the Jobs by clicking on the ""Jobs"" button and select a Job to Enable of Disable",
                                       Ui.MessageOf(AddressOf form.btnDisableJob.PerformClick))
+                         form.btnGetJobList.PerformClick()
+                         Assert.Equal("List the Jobs by clicking on the ""Jobs"" button and select a Job to Enable of Disable",
+                                      Ui.MessageOf(AddressOf form.btnEnableJob.PerformClick))
                          Assert.Equal("ENABLED", Status("purge_empty_orders"))
                      End Sub)
     End Sub
