@@ -561,6 +561,12 @@ Public Class ServerDetails
         Me.Cursor = Cursors.Arrow
     End Sub
 
+    Private Sub cbDBList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDBList.SelectedIndexChanged
+        ' Scripting looks the listed names up in the selected database, so a list made in another
+        ' database is cleared. Jobs belong to the server and stay.
+        If dbObjType <> "JOB" Then lbObjectList.Items.Clear()
+    End Sub
+
 #End Region
 
 End Class

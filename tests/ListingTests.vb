@@ -114,6 +114,11 @@ Public Class ListingTests
                          form.lbObjectList.SelectedIndex = -1
                          Assert.Equal("please select an item from the list that you want to script.", Ui.MessageOf(AddressOf form.btnScriptSelected.PerformClick))
                          Assert.Empty(Application.OpenForms.OfType(Of ScriptForm)())
+                         ' Choosing another database clears a list that was made in the first.
+                         form.btnGetTableList.PerformClick()
+                         form.lbObjectList.SelectedItem = "customers"
+                         form.cbDBList.SelectedItem = "mysql"
+                         Assert.Equal("please select an item from the list that you want to script.", Ui.MessageOf(AddressOf form.btnScriptSelected.PerformClick))
                      End Sub)
     End Sub
 End Class
