@@ -41,15 +41,14 @@ Public Class JobTests
     <Fact>
     Public Sub EnableOrDisableWithoutAListedJobSelectedGivesItsMessage()
         Ui.Run(True, Sub(form)
+                         Dim message As String = "List the Jobs by clicking on the ""Jobs"" button and select a Job to Enable of Disable"
                          form.cbDBList.SelectedItem = "sample"
                          form.btnGetTableList.PerformClick()
                          form.lbObjectList.SelectedIndex = 0
                          form.tabctrlOptions.SelectedIndex = 1
-                         Assert.Equal("List the Jobs by clicking on the ""Jobs"" button and select a Job to Enable of Disable",
-                                      Ui.MessageOf(AddressOf form.btnDisableJob.PerformClick))
+                         Assert.Equal(message, Ui.MessageOf(AddressOf form.btnDisableJob.PerformClick))
                          form.btnGetJobList.PerformClick()
-                         Assert.Equal("List the Jobs by clicking on the ""Jobs"" button and select a Job to Enable of Disable",
-                                      Ui.MessageOf(AddressOf form.btnEnableJob.PerformClick))
+                         Assert.Equal(message, Ui.MessageOf(AddressOf form.btnEnableJob.PerformClick))
                          Assert.Equal("ENABLED", Status("purge_empty_orders"))
                      End Sub)
     End Sub

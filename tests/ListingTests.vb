@@ -112,13 +112,14 @@ Public Class ListingTests
                          form.cbDBList.SelectedItem = "sample"
                          form.btnGetTableList.PerformClick()
                          form.lbObjectList.SelectedIndex = -1
-                         Assert.Equal("please select an item from the list that you want to script.", Ui.MessageOf(AddressOf form.btnScriptSelected.PerformClick))
+                         Dim message As String = "please select an item from the list that you want to script."
+                         Assert.Equal(message, Ui.MessageOf(AddressOf form.btnScriptSelected.PerformClick))
                          Assert.Empty(Application.OpenForms.OfType(Of ScriptForm)())
                          ' Choosing another database clears a list that was made in the first.
                          form.btnGetTableList.PerformClick()
                          form.lbObjectList.SelectedItem = "customers"
                          form.cbDBList.SelectedItem = "mysql"
-                         Assert.Equal("please select an item from the list that you want to script.", Ui.MessageOf(AddressOf form.btnScriptSelected.PerformClick))
+                         Assert.Equal(message, Ui.MessageOf(AddressOf form.btnScriptSelected.PerformClick))
                      End Sub)
     End Sub
 End Class
