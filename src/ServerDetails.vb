@@ -158,34 +158,34 @@ Public Class ServerDetails
         lbObjectList.Items.Clear()
         pbmain.Visible = True
         Dim dbindex As Integer
-        Dim tbLecd As Table
+        Dim tbl As Table
         Dim urns() As Urn
         Dim tSvr As New Server(conn)
         dbindex = cbDBList.SelectedIndex
         ' Databases are indexed by the combo position; this relies on PopulateDBList adding them
         ' in collection order with no filtering.
-        Dim ix As Integer = tSvr.Databases(dbindex).Tables.Count
-        lblObjList.Text = "Total number of Tables: " & ix.ToString
+        Dim numTables As Integer = tSvr.Databases(dbindex).Tables.Count
+        lblObjList.Text = "Total number of Tables: " & numTables.ToString
         pbmain.Value = 0
         ' Maximum counts every object, system ones included. Value also advances for objects that
         ' are filtered out, so it ends exactly at Maximum.
-        pbmain.Maximum = ix
+        pbmain.Maximum = numTables
         ReDim urns(1)
-        For Each tbLecd In tSvr.Databases(dbindex).Tables
+        For Each tbl In tSvr.Databases(dbindex).Tables
             ReDim urns(0)
-            urns(0) = tbLecd.Urn
+            urns(0) = tbl.Urn
             If cbxExcludeSysObjects.Checked = False Then
-                lbObjectList.Items.Add(tbLecd.Name.ToString)
+                lbObjectList.Items.Add(tbl.Name.ToString)
             Else
-                If Not tbLecd.IsSystemObject Then
-                    lbObjectList.Items.Add(tbLecd.Name.ToString)
+                If Not tbl.IsSystemObject Then
+                    lbObjectList.Items.Add(tbl.Name.ToString)
                 End If
             End If
             pbmain.Value += 1
             ' The loop runs on the UI thread, so Refresh is what lets the progress bar repaint
             ' between objects.
             Me.Refresh()
-        Next tbLecd
+        Next tbl
         dbObjType = "TABLE"
         CallAppropriateGroupbox(dbObjType)
         gbxScripting.Enabled = True
@@ -197,29 +197,29 @@ Public Class ServerDetails
         Me.Cursor = Cursors.WaitCursor
         lbObjectList.Items.Clear()
         pbmain.Visible = True
-        Dim sprocLcd As StoredProcedure
+        Dim sproc As StoredProcedure
         Dim dbindex As Integer
         Dim tSvr As New Server(conn)
         Dim urns() As Urn
         dbindex = cbDBList.SelectedIndex
-        Dim ix As Integer = tSvr.Databases(dbindex).StoredProcedures.Count
-        lblObjList.Text = "Total number of Stored Procedures: " & ix.ToString
-        pbmain.Maximum = ix
+        Dim numSprocs As Integer = tSvr.Databases(dbindex).StoredProcedures.Count
+        lblObjList.Text = "Total number of Stored Procedures: " & numSprocs.ToString
+        pbmain.Maximum = numSprocs
         pbmain.Value = 0
         ReDim urns(1)
-        For Each sprocLcd In tSvr.Databases(dbindex).StoredProcedures
+        For Each sproc In tSvr.Databases(dbindex).StoredProcedures
             ReDim urns(0)
-            urns(0) = sprocLcd.Urn
+            urns(0) = sproc.Urn
             If cbxExcludeSysObjects.Checked = False Then
-                lbObjectList.Items.Add(sprocLcd.Name.ToString)
+                lbObjectList.Items.Add(sproc.Name.ToString)
             Else
-                If Not sprocLcd.IsSystemObject Then
-                    lbObjectList.Items.Add(sprocLcd.Name.ToString)
+                If Not sproc.IsSystemObject Then
+                    lbObjectList.Items.Add(sproc.Name.ToString)
                 End If
             End If
             pbmain.Value += 1
             Me.Refresh()
-        Next sprocLcd
+        Next sproc
         dbObjType = "STOREDPROCEDURE"
         CallAppropriateGroupbox(dbObjType)
         gbxScripting.Enabled = True
@@ -361,16 +361,16 @@ Public Class ServerDetails
         lbObjectList.Items.Clear()
         pbmain.Visible = True
         Dim tSvr As New Server(conn)
-        Dim ix As Integer = tSvr.JobServer.Jobs.Count
+        Dim numJobs As Integer = tSvr.JobServer.Jobs.Count
         pbmain.Value = 0
-        pbmain.Maximum = ix
-        lblObjList.Text = "Total number of Jobs on " & tSvr.Name.ToString & ": " & ix.ToString
-        Dim dbLecd As String
+        pbmain.Maximum = numJobs
+        lblObjList.Text = "Total number of Jobs on " & tSvr.Name.ToString & ": " & numJobs.ToString
+        Dim jobName As String
         ' pbmain.Value doubles as the loop index. Jobs are added unfiltered and in collection
         ' order, so a list index equals the Jobs index that scripting, enable and disable use.
-        While pbmain.Value < ix
-            dbLecd = tSvr.JobServer.Jobs(pbmain.Value).Name
-            lbObjectList.Items.Add(dbLecd)
+        While pbmain.Value < numJobs
+            jobName = tSvr.JobServer.Jobs(pbmain.Value).Name
+            lbObjectList.Items.Add(jobName)
             pbmain.Value += 1
             Me.Refresh()
         End While
@@ -423,30 +423,30 @@ Public Class ServerDetails
         Me.Cursor = Cursors.WaitCursor
         lbObjectList.Items.Clear()
         pbmain.Visible = True
-        Dim funcLcd As UserDefinedFunction
+        Dim func As UserDefinedFunction
         Dim dbindex As Integer
         Dim tSvr As New Server(conn)
         Dim urns() As Urn
         db = tSvr.Databases.Item(cbDBList.SelectedItem)
         dbindex = cbDBList.SelectedIndex
-        Dim ix As Integer = tSvr.Databases(dbindex).UserDefinedFunctions.Count
-        lblObjList.Text = "Total number of UserDefinedFunctions: " & ix.ToString
-        pbmain.Maximum = ix
+        Dim numFunctions As Integer = tSvr.Databases(dbindex).UserDefinedFunctions.Count
+        lblObjList.Text = "Total number of UserDefinedFunctions: " & numFunctions.ToString
+        pbmain.Maximum = numFunctions
         pbmain.Value = 0
         ReDim urns(1)
-        For Each funcLcd In tSvr.Databases(dbindex).UserDefinedFunctions
+        For Each func In tSvr.Databases(dbindex).UserDefinedFunctions
             ReDim urns(0)
-            urns(0) = funcLcd.Urn
+            urns(0) = func.Urn
             If cbxExcludeSysObjects.Checked = False Then
-                lbObjectList.Items.Add(funcLcd.Name.ToString)
+                lbObjectList.Items.Add(func.Name.ToString)
             Else
-                If Not funcLcd.IsSystemObject Then
-                    lbObjectList.Items.Add(funcLcd.Name.ToString)
+                If Not func.IsSystemObject Then
+                    lbObjectList.Items.Add(func.Name.ToString)
                 End If
             End If
             pbmain.Value += 1
             Me.Refresh()
-        Next funcLcd
+        Next func
         dbObjType = "FUNC"
         CallAppropriateGroupbox(dbObjType)
         gbxScripting.Enabled = True
@@ -473,32 +473,32 @@ Public Class ServerDetails
         Me.Cursor = Cursors.WaitCursor
         lbObjectList.Items.Clear()
         pbmain.Visible = True
-        Dim couLecd As View
+        Dim vw As View
         Dim dbindex As Integer
         ' Views are read through srv, so this list uses the connection made in btnConnect_Click.
         ' This local db hides the field of the same name.
         Dim db As Database = srv.Databases.Item(cbDBList.SelectedItem)
         Dim urns() As Urn
         dbindex = cbDBList.SelectedIndex
-        Dim ix As Integer = srv.Databases(dbindex).Views.Count
+        Dim numViews As Integer = srv.Databases(dbindex).Views.Count
 
-        lblObjList.Text = "Total number of Views: " & ix.ToString
-        pbmain.Maximum = ix
+        lblObjList.Text = "Total number of Views: " & numViews.ToString
+        pbmain.Maximum = numViews
         pbmain.Value = 0
         ReDim urns(1)
-        For Each couLecd In srv.Databases(dbindex).Views
+        For Each vw In srv.Databases(dbindex).Views
             ReDim urns(0)
-            urns(0) = couLecd.Urn
+            urns(0) = vw.Urn
             If cbxExcludeSysObjects.Checked = False Then
-                lbObjectList.Items.Add(couLecd.Name.ToString)
+                lbObjectList.Items.Add(vw.Name.ToString)
             Else
-                If Not couLecd.IsSystemObject Then
-                    lbObjectList.Items.Add(couLecd.Name.ToString)
+                If Not vw.IsSystemObject Then
+                    lbObjectList.Items.Add(vw.Name.ToString)
                 End If
             End If
             pbmain.Value += 1
             Me.Refresh()
-        Next couLecd
+        Next vw
         dbObjType = "VIEW"
         CallAppropriateGroupbox(dbObjType)
         gbxScripting.Enabled = True
