@@ -159,7 +159,6 @@ Public Class ServerDetails
         pbmain.Visible = True
         Dim dbindex As Integer
         Dim tbl As Table
-        Dim urns() As Urn
         Dim tSvr As New Server(conn)
         dbindex = cbDBList.SelectedIndex
         ' Databases are indexed by the combo position; this relies on PopulateDBList adding them
@@ -170,10 +169,7 @@ Public Class ServerDetails
         ' Maximum counts every object, system ones included. Value also advances for objects that
         ' are filtered out, so it ends exactly at Maximum.
         pbmain.Maximum = numTables
-        ReDim urns(1)
         For Each tbl In tSvr.Databases(dbindex).Tables
-            ReDim urns(0)
-            urns(0) = tbl.Urn
             If cbxExcludeSysObjects.Checked = False Then
                 lbObjectList.Items.Add(tbl.Name.ToString)
             Else
@@ -200,16 +196,12 @@ Public Class ServerDetails
         Dim sproc As StoredProcedure
         Dim dbindex As Integer
         Dim tSvr As New Server(conn)
-        Dim urns() As Urn
         dbindex = cbDBList.SelectedIndex
         Dim numSprocs As Integer = tSvr.Databases(dbindex).StoredProcedures.Count
         lblObjList.Text = "Total number of Stored Procedures: " & numSprocs.ToString
         pbmain.Maximum = numSprocs
         pbmain.Value = 0
-        ReDim urns(1)
         For Each sproc In tSvr.Databases(dbindex).StoredProcedures
-            ReDim urns(0)
-            urns(0) = sproc.Urn
             If cbxExcludeSysObjects.Checked = False Then
                 lbObjectList.Items.Add(sproc.Name.ToString)
             Else
@@ -426,17 +418,13 @@ Public Class ServerDetails
         Dim func As UserDefinedFunction
         Dim dbindex As Integer
         Dim tSvr As New Server(conn)
-        Dim urns() As Urn
         db = tSvr.Databases.Item(cbDBList.SelectedItem)
         dbindex = cbDBList.SelectedIndex
         Dim numFunctions As Integer = tSvr.Databases(dbindex).UserDefinedFunctions.Count
         lblObjList.Text = "Total number of UserDefinedFunctions: " & numFunctions.ToString
         pbmain.Maximum = numFunctions
         pbmain.Value = 0
-        ReDim urns(1)
         For Each func In tSvr.Databases(dbindex).UserDefinedFunctions
-            ReDim urns(0)
-            urns(0) = func.Urn
             If cbxExcludeSysObjects.Checked = False Then
                 lbObjectList.Items.Add(func.Name.ToString)
             Else
@@ -476,19 +464,13 @@ Public Class ServerDetails
         Dim vw As View
         Dim dbindex As Integer
         ' Views are read through srv, so this list uses the connection made in btnConnect_Click.
-        ' This local db hides the field of the same name.
-        Dim db As Database = srv.Databases.Item(cbDBList.SelectedItem)
-        Dim urns() As Urn
         dbindex = cbDBList.SelectedIndex
         Dim numViews As Integer = srv.Databases(dbindex).Views.Count
 
         lblObjList.Text = "Total number of Views: " & numViews.ToString
         pbmain.Maximum = numViews
         pbmain.Value = 0
-        ReDim urns(1)
         For Each vw In srv.Databases(dbindex).Views
-            ReDim urns(0)
-            urns(0) = vw.Urn
             If cbxExcludeSysObjects.Checked = False Then
                 lbObjectList.Items.Add(vw.Name.ToString)
             Else
@@ -531,8 +513,6 @@ Public Class ServerDetails
             Exit Sub
         End If
 
-        Dim db As New Database
-        db = srv.Databases.Item(cbDBList.SelectedItem)
         Dim dbindex As Integer = cbDBList.SelectedIndex
         ' Only database-level DDL triggers are listed; triggers on tables are not in this
         ' collection. The scripting branch looks names up in the same db.Triggers collection.
@@ -540,11 +520,7 @@ Public Class ServerDetails
         lblObjList.Text = "Total number of Triggers: " & svrTrigCol.Count.ToString
         pbmain.Maximum = svrTrigCol.Count
         pbmain.Value = 0
-        Dim tTrigger As New Trigger()
-        Dim urns(1) As Urn
         For Each objTrig As DatabaseDdlTrigger In svrTrigCol
-            ReDim urns(0)
-            urns(0) = objTrig.Urn
             If cbxExcludeSysObjects.Checked = False Then
                 lbObjectList.Items.Add(objTrig.Name.ToString)
             Else

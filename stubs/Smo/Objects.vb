@@ -1,5 +1,5 @@
 ' Stand-in for SMO's Database, its object collections, the scriptable objects (Table, View,
-' StoredProcedure, UserDefinedFunction, DatabaseDdlTrigger, Agent.Job), Trigger and ScriptingOptions
+' StoredProcedure, UserDefinedFunction, DatabaseDdlTrigger, Agent.Job) and ScriptingOptions
 ' (Microsoft.SqlServer.Management.Smo), over a MariaDB server's information_schema and its
 ' SHOW CREATE statements. See README.md.
 Imports System.Collections
@@ -155,12 +155,6 @@ Namespace Microsoft.SqlServer.Management.Smo
             End Get
         End Property
 
-        Public ReadOnly Property Urn As Urn
-            Get
-                Return New Urn("Server[@Name='" & srv.Name & "']/Database[@Name='" & dbName & "']/" & Me.GetType().Name & "[@Name='" & Name & "']")
-            End Get
-        End Property
-
         ''' <summary>`database`.`name`</summary>
         Friend ReadOnly Property QualifiedName As String
             Get
@@ -269,10 +263,6 @@ Namespace Microsoft.SqlServer.Management.Smo
         Public Sub New()
             MyBase.New("TRIGGER", 2)
         End Sub
-    End Class
-
-    ''' <summary>The code only makes one; nothing is read from it.</summary>
-    Public Class Trigger
     End Class
 
 End Namespace

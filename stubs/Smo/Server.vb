@@ -1,4 +1,4 @@
-' Stand-in for SMO's Server, its Information, Logins and JobServer, SmoException and Urn
+' Stand-in for SMO's Server, its Information, Logins and JobServer and SmoException
 ' (Microsoft.SqlServer.Management.Smo), reading each from a MariaDB server. See README.md.
 Imports System.Collections.Generic
 Imports Microsoft.SqlServer.Management.Common
@@ -150,19 +150,6 @@ Namespace Microsoft.SqlServer.Management.Smo
         Public Sub New(ByVal message As String, ByVal inner As Exception)
             MyBase.New(message, inner)
         End Sub
-    End Class
-
-    ''' <summary>An object's path, e.g. Server[@Name='localhost']/Database[@Name='sample']/Table[@Name='customers'].</summary>
-    Public Class Urn
-        Public ReadOnly Value As String
-
-        Friend Sub New(ByVal value As String)
-            Me.Value = value
-        End Sub
-
-        Public Overrides Function ToString() As String
-            Return Value
-        End Function
     End Class
 
 End Namespace
