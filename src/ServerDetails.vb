@@ -37,12 +37,12 @@ Public Class ServerDetails
 
     Public Sub PopulateServerDetails()
         Try
-            rtbDetails.Text = "SQL Server Version: " & srv.Information.VersionString.ToString _
+            rtbDetails.Text = "SQL Server Version: " & srv.Information.VersionString _
                                  & ControlChars.NewLine & "SQL Server Edition: " & srv.Information.Edition _
                             & ControlChars.NewLine & "Product Level:      " & srv.Information.ProductLevel _
                             & ControlChars.NewLine & "Instance Name:      " & srv.Name.ToUpper _
-                            & ControlChars.NewLine & "Collation:          " & srv.Information.Collation.ToString _
-                            & ControlChars.NewLine & "Operation System:   " & srv.Information.OSVersion.ToString _
+                            & ControlChars.NewLine & "Collation:          " & srv.Information.Collation _
+                            & ControlChars.NewLine & "Operation System:   " & srv.Information.OSVersion _
                             & ControlChars.NewLine & "PhysicalMemory(MB): " & srv.Information.PhysicalMemory.ToString _
                             & ControlChars.NewLine & "Processors:         " & srv.Information.Processors.ToString _
                             & ControlChars.NewLine & "Is Clustered:       " & srv.Information.IsClustered.ToString _
@@ -171,10 +171,10 @@ Public Class ServerDetails
         pbmain.Maximum = numTables
         For Each tbl In tSvr.Databases(dbindex).Tables
             If cbxExcludeSysObjects.Checked = False Then
-                lbObjectList.Items.Add(tbl.Name.ToString)
+                lbObjectList.Items.Add(tbl.Name)
             Else
                 If Not tbl.IsSystemObject Then
-                    lbObjectList.Items.Add(tbl.Name.ToString)
+                    lbObjectList.Items.Add(tbl.Name)
                 End If
             End If
             pbmain.Value += 1
@@ -203,10 +203,10 @@ Public Class ServerDetails
         pbmain.Value = 0
         For Each sproc In tSvr.Databases(dbindex).StoredProcedures
             If cbxExcludeSysObjects.Checked = False Then
-                lbObjectList.Items.Add(sproc.Name.ToString)
+                lbObjectList.Items.Add(sproc.Name)
             Else
                 If Not sproc.IsSystemObject Then
-                    lbObjectList.Items.Add(sproc.Name.ToString)
+                    lbObjectList.Items.Add(sproc.Name)
                 End If
             End If
             pbmain.Value += 1
@@ -356,7 +356,7 @@ Public Class ServerDetails
         Dim numJobs As Integer = tSvr.JobServer.Jobs.Count
         pbmain.Value = 0
         pbmain.Maximum = numJobs
-        lblObjList.Text = "Total number of Jobs on " & tSvr.Name.ToString & ": " & numJobs.ToString
+        lblObjList.Text = "Total number of Jobs on " & tSvr.Name & ": " & numJobs.ToString
         Dim jobName As String
         ' pbmain.Value doubles as the loop index. Jobs are added unfiltered and in collection
         ' order, so a list index equals the Jobs index that scripting, enable and disable use.
@@ -388,7 +388,7 @@ Public Class ServerDetails
             ' Setting IsEnabled only changes the local object; Alter writes the change to the
             ' server.
             tJob.Alter()
-            MsgBox(tSvr.JobServer.Jobs(jobnum).Name.ToString & ".IsEnabled = " & tSvr.JobServer.Jobs(jobnum).IsEnabled.ToString)
+            MsgBox(tSvr.JobServer.Jobs(jobnum).Name & ".IsEnabled = " & tSvr.JobServer.Jobs(jobnum).IsEnabled.ToString)
             Me.Cursor = Cursors.Arrow
         End If
 
@@ -406,7 +406,7 @@ Public Class ServerDetails
             ' server.
             tSvr.JobServer.Jobs(Me.lbObjectList.SelectedIndex).IsEnabled = True
             tSvr.JobServer.Jobs(Me.lbObjectList.SelectedIndex).Alter()
-            MsgBox(tSvr.JobServer.Jobs(Me.lbObjectList.SelectedIndex).Name.ToString & ".IsEnabled = " & tSvr.JobServer.Jobs(Me.lbObjectList.SelectedIndex).IsEnabled.ToString)
+            MsgBox(tSvr.JobServer.Jobs(Me.lbObjectList.SelectedIndex).Name & ".IsEnabled = " & tSvr.JobServer.Jobs(Me.lbObjectList.SelectedIndex).IsEnabled.ToString)
             Me.Cursor = Cursors.Arrow
         End If
     End Sub
@@ -426,10 +426,10 @@ Public Class ServerDetails
         pbmain.Value = 0
         For Each func In tSvr.Databases(dbindex).UserDefinedFunctions
             If cbxExcludeSysObjects.Checked = False Then
-                lbObjectList.Items.Add(func.Name.ToString)
+                lbObjectList.Items.Add(func.Name)
             Else
                 If Not func.IsSystemObject Then
-                    lbObjectList.Items.Add(func.Name.ToString)
+                    lbObjectList.Items.Add(func.Name)
                 End If
             End If
             pbmain.Value += 1
@@ -472,10 +472,10 @@ Public Class ServerDetails
         pbmain.Value = 0
         For Each vw In srv.Databases(dbindex).Views
             If cbxExcludeSysObjects.Checked = False Then
-                lbObjectList.Items.Add(vw.Name.ToString)
+                lbObjectList.Items.Add(vw.Name)
             Else
                 If Not vw.IsSystemObject Then
-                    lbObjectList.Items.Add(vw.Name.ToString)
+                    lbObjectList.Items.Add(vw.Name)
                 End If
             End If
             pbmain.Value += 1
@@ -522,10 +522,10 @@ Public Class ServerDetails
         pbmain.Value = 0
         For Each objTrig As DatabaseDdlTrigger In svrTrigCol
             If cbxExcludeSysObjects.Checked = False Then
-                lbObjectList.Items.Add(objTrig.Name.ToString)
+                lbObjectList.Items.Add(objTrig.Name)
             Else
                 If Not objTrig.IsSystemObject Then
-                    lbObjectList.Items.Add(objTrig.Name.ToString)
+                    lbObjectList.Items.Add(objTrig.Name)
                 End If
             End If
             pbmain.Value += 1
