@@ -20,17 +20,16 @@ Public Class ServerDetails
 
     ''' <summary>
     ''' This reads the field dbObjType, not the parameter, so callers set the field before calling.
-    ''' Tab 0 is General and tab 1 is Job, in the order the designer adds them.
     ''' </summary>
     Public Sub CallAppropriateGroupbox(ByVal dbObjecttype As String)
         tabctrlOptions.Enabled = True
         If dbObjType <> "JOB" Then
-            tabctrlOptions.SelectTab(0)
+            tabctrlOptions.SelectTab(tabpageGeneral)
         Else
             If dbObjType = "JOB" Then
-                tabctrlOptions.SelectTab(1)
+                tabctrlOptions.SelectTab(tabpageJob)
             Else
-                tabctrlOptions.SelectTab(0)
+                tabctrlOptions.SelectTab(tabpageGeneral)
             End If
         End If
     End Sub
