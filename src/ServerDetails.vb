@@ -297,28 +297,23 @@ Public Class ServerDetails
                     coll = db.Triggers.Item(Me.lbObjectList.SelectedItem).script(optObject)
                     pbmain.Maximum = arrayScript.Count
                 End If
-                Dim ind As Integer = 0
                 If ChkWithDrop.Checked Then
                     For Each line As String In Dropcoll
-                        ' ind tracks the loop position, so Dropcoll(ind) is the current line.
-                        arrayScript.Add(Dropcoll(ind))
-                        ind = ind + 1
+                        arrayScript.Add(line)
                     Next
                     arrayScript.Add("go" & ControlChars.NewLine)
                 End If
-                ind = 0
                 For Each line As String In coll
                     ' CREATE PROCEDURE, VIEW, FUNCTION and TRIGGER must start their own batch, so
                     ' a GO is added after each SET line that SMO emits before the CREATE. GRANT
                     ' lines get a GO in front so the permissions run after the object exists.
                     If line.StartsWith("SET QUOTED_IDENTIFIER") Or line.StartsWith("SET ANSI_NULLS") Then
-                        arrayScript.Add(coll(ind) & ControlChars.NewLine & "GO")
+                        arrayScript.Add(line & ControlChars.NewLine & "GO")
                     ElseIf line.StartsWith("GRANT") Then
-                        arrayScript.Add(ControlChars.NewLine & "go " & ControlChars.NewLine & coll(ind))
+                        arrayScript.Add(ControlChars.NewLine & "go " & ControlChars.NewLine & line)
                     Else
-                        arrayScript.Add(coll(ind))
+                        arrayScript.Add(line)
                     End If
-                    ind = ind + 1
                 Next
                 ' The closing GO ends the last batch.
                 arrayScript.Add(ControlChars.NewLine & "GO" & ControlChars.NewLine & "--- End Of Script ---")
