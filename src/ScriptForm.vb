@@ -1,6 +1,6 @@
 Public NotInheritable Class ScriptForm
    
-    Private Sub AboutBox1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ScriptForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim applicationTitle As String
         ' VB treats Nothing as equal to "", so a missing or empty title falls back to the assembly
         ' name.

@@ -6,7 +6,7 @@ Imports Microsoft.SqlServer.Management.Common
 ''' </summary>
 Public Class ServerDetails
 
-#Region "Declaration and Gloabl Variables"
+#Region "Declaration and Global Variables"
     ''' <summary>
     ''' Holds the type of the listed objects: TABLE, STOREDPROCEDURE, FUNC, JOB, VIEW or TRIGGER.
     ''' Scripting and the job buttons compare against these exact strings.
@@ -83,7 +83,7 @@ Public Class ServerDetails
     ''' <summary>
     ''' Listing and scripting stay disabled until btnConnect_Click connects.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ServerDetails_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.AppStarting
         Me.Text = "MS SQL Server scripter - by SBrimevel (brimevel.info)"
         txtServerName.Text = "dbdev.example"
