@@ -65,7 +65,6 @@ Public Class ServerDetails
                 ' Databases are added in srv.Databases order, so other handlers can use
                 ' cbDBList.SelectedIndex as an index into Databases.
                 cbDBList.Items.Add(srv.Databases.Item(ix).ToString)
-                srv.Databases.GetEnumerator.MoveNext()
                 ix += 1
             End While
             lblNumDatabases.Text = "(" & numDB.ToString & ")"
