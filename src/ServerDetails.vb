@@ -350,12 +350,10 @@ Public Class ServerDetails
         pbmain.Value = 0
         pbmain.Maximum = numJobs
         lblObjList.Text = "Total number of Jobs on " & tSvr.Name & ": " & numJobs.ToString
-        Dim jobName As String
         ' pbmain.Value doubles as the loop index. Jobs are added unfiltered and in collection
         ' order, so a list index equals the Jobs index that scripting, enable and disable use.
         While pbmain.Value < numJobs
-            jobName = tSvr.JobServer.Jobs(pbmain.Value).Name
-            lbObjectList.Items.Add(jobName)
+            lbObjectList.Items.Add(tSvr.JobServer.Jobs(pbmain.Value).Name)
             pbmain.Value += 1
             Me.Refresh()
         End While
