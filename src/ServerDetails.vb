@@ -409,7 +409,6 @@ Public Class ServerDetails
         Dim func As UserDefinedFunction
         Dim dbindex As Integer
         Dim tSvr As New Server(conn)
-        db = tSvr.Databases.Item(cbDBList.SelectedItem)
         dbindex = cbDBList.SelectedIndex
         Dim numFunctions As Integer = tSvr.Databases(dbindex).UserDefinedFunctions.Count
         lblObjList.Text = "Total number of UserDefinedFunctions: " & numFunctions.ToString
