@@ -1,4 +1,4 @@
-' Stand-in for SMO's Server, its Information, Logins and JobServer and SmoException
+' Stand-in for SMO's Server, its Information, Logins and JobServer, and SmoException
 ' (Microsoft.SqlServer.Management.Smo), reading each from a MariaDB server. See README.md.
 Imports System.Collections.Generic
 Imports Microsoft.SqlServer.Management.Common
